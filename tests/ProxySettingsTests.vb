@@ -10,14 +10,15 @@ Public Class ProxySettingsTests
   <Fact>
   Public Sub OkReplacesTheSettingsForTheNextDownloadAndCancelKeepsThem()
     Using proxy As New TestServer(New Dictionary(Of String, String) From {{"/setup.txt", "through the proxy"}})
-      Dim folder As String = UsePackages( _
+      Dim folder As String = UsePackages(Nothing)
+      File.WriteAllText("packages.xml",
         <packages title="T">
           <item><title>Item</title><description>D</description><icon>icon.png</icon>
             <download execute="false" delete="false" params="" windowstyle="Normal">
               <uri>http://example.test/setup.txt</uri><localpath><%= Path.Combine(folder, "setup.txt") %></localpath>
             </download>
           </item>
-        </packages>)
+        </packages>.ToString())
       Using form As New frmInstaller
         form.Show()
         Dim link As LinkLabel = Find(Of LinkLabel)(form, "lnkProxySettings")
