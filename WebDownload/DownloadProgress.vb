@@ -10,6 +10,7 @@ Public Class DownloadProgress
     Private _tempFile As FileInfo
     Private WithEvents _client As WebClient
     Private _finished As Boolean = False
+    Private _shownPercentage As Integer = -1
 
     Public Sub New(ByVal title As String, ByVal uri As String, ByVal fileName As String, ByVal proxy As IWebProxy)
         MyBase.New()
@@ -47,6 +48,10 @@ Public Class DownloadProgress
     ' WebClient may raise its events on another thread than the one that shows this dialog (under
     ' Mono, on the program's first window thread), so both hand on to the dialog's own thread.
     Private Sub _client_DownloadProgressChanged(ByVal sender As Object, ByVal e As DownloadProgressChangedEventArgs) Handles _client.DownloadProgressChanged
+        ' Only a new percentage is shown: a flood of repaints while the installer's window is
+        ' painted on its own thread crashes Mono's drawing.
+        If e.ProgressPercentage = _shownPercentage AndAlso e.TotalBytesToReceive > 0 Then Return
+        _shownPercentage = e.ProgressPercentage
         BeginInvoke(New Action(Of DownloadProgressChangedEventArgs)(AddressOf ShowProgress), e)
     End Sub
 
