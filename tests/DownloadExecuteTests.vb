@@ -3,7 +3,7 @@ Imports DrareTro.WebDownload
 Public Class DownloadExecuteTests
   Implements IDisposable
 
-  Private _server As New TestServer(New Dictionary(Of String, String) From {{"/a.txt", "first"}, {"/b.txt", "second"}})
+  Private _server As New TestServer(New Dictionary(Of String, String) From {{"/a.txt", "first"}})
   Private _folder As String = UsePackages(Nothing)
 
   Public Sub Dispose() Implements IDisposable.Dispose
@@ -61,10 +61,19 @@ Public Class DownloadExecuteTests
 
   <Fact>
   Public Sub ClickOnAnItemDownloadsItsFilesThenRunsItsExecuteStep()
-    Dim seen As List(Of String) = Install(InstallItem("a.txt", "b.txt"))
+    ' The second download is Mono's strong name tool, run with its parameters (it writes a key
+    ' file beside itself, in the download's folder) and deleted afterwards.
+    _server.Files("/sn.exe") = File.ReadAllText(Path.Combine(Runtime.InteropServices.RuntimeEnvironment.GetRuntimeDirectory(), "sn.exe"), Text.Encoding.GetEncoding(28591))
+    Dim packages As XElement = InstallItem("a.txt", "sn.exe")
+    Dim run As XElement = packages.<item>.<download>(1)
+    run.@execute = "true"
+    run.@delete = "true"
+    run.@params = "-k ran.snk"
+    Dim seen As List(Of String) = Install(packages)
     Assert.Equal({"Downloading File (1 of 2)", "Downloading File (2 of 2)"}, seen)
     Assert.Equal("first", File.ReadAllText(Path.Combine(_folder, "dl", "a.txt")))
-    Assert.Equal("second", File.ReadAllText(Path.Combine(_folder, "dl", "b.txt")))
+    Assert.True(File.Exists(Path.Combine(_folder, "dl", "ran.snk")))
+    Assert.False(File.Exists(Path.Combine(_folder, "dl", "sn.exe")))
     Assert.Equal("one two", Ran)
   End Sub
 

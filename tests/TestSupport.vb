@@ -109,17 +109,17 @@ End Module
 ''' <summary>
 ''' A small HTTP server on 127.0.0.1, a proxy too: it records each request's target (a path, or a
 ''' whole address when asked as a proxy), waits a little so that the download dialog can be seen,
-''' and answers with the file of that path, or 404. The path /stall sends a part and then waits.
+''' and answers with the file of that path (Latin-1 text, so any bytes), or 404. The path /stall sends a part and then waits.
 ''' </summary>
 Friend Class TestServer
   Implements IDisposable
 
   Private _listener As New TcpListener(IPAddress.Loopback, 0)
-  Private _files As Dictionary(Of String, String)
+  Public ReadOnly Files As Dictionary(Of String, String)
   Public ReadOnly Requests As New List(Of String)
 
   Public Sub New(ByVal files As Dictionary(Of String, String))
-    _files = files
+    Me.Files = files
     _listener.Start()
     Dim t As New Thread(AddressOf Serve)
     t.IsBackground = True
@@ -155,12 +155,12 @@ Friend Class TestServer
           Dim head As String
           If path = "/stall" Then
             head = "HTTP/1.0 200 OK" & vbCrLf & "Content-Length: 1000000" & vbCrLf & vbCrLf & "partial"
-          ElseIf _files.TryGetValue(path, body) Then
+          ElseIf Files.TryGetValue(path, body) Then
             head = String.Format("HTTP/1.0 200 OK{0}Content-Length: {1}{0}{0}{2}", vbCrLf, body.Length, body)
           Else
             head = "HTTP/1.0 404 Not Found" & vbCrLf & "Content-Length: 0" & vbCrLf & vbCrLf
           End If
-          Dim bytes() As Byte = Text.Encoding.ASCII.GetBytes(head)
+          Dim bytes() As Byte = Text.Encoding.GetEncoding(28591).GetBytes(head)
           stream.Write(bytes, 0, bytes.Length)
           If path = "/stall" Then reader.ReadLine()
         End Using
