@@ -109,7 +109,8 @@ End Module
 ''' <summary>
 ''' A small HTTP server on 127.0.0.1, a proxy too: it records each request's target (a path, or a
 ''' whole address when asked as a proxy), waits a little so that the download dialog can be seen,
-''' and answers with the file of that path (Latin-1 text, so any bytes), or 404. The path /stall sends a part and then waits.
+''' and answers with the file of that path (Latin-1 text, so any bytes), or 404. The path /stall
+''' sends a part and then waits.
 ''' </summary>
 Friend Class TestServer
   Implements IDisposable
