@@ -65,7 +65,7 @@ Public Class DownloadExecute
       Me._waitHandle.Set()
       If Not (Me._cb Is Nothing) Then
         Try
-          Me._cb.Invoke(Me._state)
+          Me._cb.Invoke(Me)
         Catch
         End Try
       End If

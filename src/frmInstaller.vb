@@ -183,9 +183,9 @@ Public Class frmInstaller
         Try
 
             Dim index As Integer = Convert.ToInt32(CType(sender, Control).Tag)
-            ' The async result is kept for EndDownloadAndExecuteItem in the callback. The panels
-            ' stay disabled until then, so a second package cannot be started while one is
-            ' running.
+            ' The callback is handed the async result for EndDownloadAndExecuteItem, as it may run
+            ' before this call returns. The panels stay disabled until then, so a second package
+            ' cannot be started while one is running.
             _downloadExecuteAr = DownloadExecute.BeginDownloadAndExecuteItem(_config, index, _proxySettings, Nothing, AddressOf DownloadExecuteCompleteCallback)
             SetEnabledStatus(False)
 
@@ -206,7 +206,7 @@ Public Class frmInstaller
 
         Try
             ' Any error from the download or run is raised here, not in the Begin call.
-            DownloadExecute.EndDownloadAndExecuteItem(_downloadExecuteAr)
+            DownloadExecute.EndDownloadAndExecuteItem(CType(state, IAsyncResult))
         Catch ex As Exception
             MessageBox.Show( _
               String.Format( _

@@ -105,4 +105,26 @@ Public Class DownloadExecuteTests
     Assert.Equal({"Error Occurred"}, Install(packages))
   End Sub
 
+  <Fact>
+  Public Sub TheCallbackIsHandedTheOperationToEnd()
+    ' The operation may end before Begin returns its result, so the callback gets it as well.
+    Dim packages As XElement = InstallItem()
+    packages.<item>.<execute>.@windowstyle = "NoSuchStyle"
+    Dim config As New Xml.XmlDocument
+    config.LoadXml(packages.ToString())
+    Dim ended As Exception = Nothing
+    Dim done As New ManualResetEvent(False)
+    DownloadExecute.BeginDownloadAndExecuteItem(config, 0, New ProxySettings, Nothing, _
+      Sub(state As Object)
+        Try
+          DownloadExecute.EndDownloadAndExecuteItem(CType(state, IAsyncResult))
+        Catch ex As Exception
+          ended = ex
+        End Try
+        done.Set()
+      End Sub)
+    Assert.True(done.WaitOne(30000))
+    Assert.IsType(Of ApplicationException)(ended)
+  End Sub
+
 End Class
