@@ -87,11 +87,13 @@ Public Class DownloadExecute
       Dim style As ProcessWindowStyle = _
             CType([Enum].Parse(GetType(ProcessWindowStyle), executeItem.GetAttribute("windowstyle")), ProcessWindowStyle)
       If fileInfo.Exists Then
-        Dim proc As Process = ExecuteURI(fileInfo.FullName, fileInfo.Directory.FullName, params, style)
-        If wait Then proc.WaitForExit()
+        Using proc As Process = ExecuteURI(fileInfo.FullName, fileInfo.Directory.FullName, params, style)
+          If wait Then proc.WaitForExit()
+        End Using
       ElseIf tmpFileInfo.Exists Then
-        Dim proc As Process = ExecuteURI(tmpFileInfo.FullName, tmpFileInfo.Directory.FullName, params, style)
-        If wait Then proc.WaitForExit()
+        Using proc As Process = ExecuteURI(tmpFileInfo.FullName, tmpFileInfo.Directory.FullName, params, style)
+          If wait Then proc.WaitForExit()
+        End Using
       End If
     Next
   End Sub
@@ -167,21 +169,23 @@ Public Class DownloadExecute
     Dim params As String = downloadItem.GetAttribute("params")
     Dim style As ProcessWindowStyle = _
         CType([Enum].Parse(GetType(ProcessWindowStyle), downloadItem.GetAttribute("windowstyle")), ProcessWindowStyle)
-    Dim dp As New DownloadProgress(title, uri, fiTmp.FullName, proxySettings.ProxyObject)
-    If dp.ShowDialog = DialogResult.OK Then
-      Dim fiNewTmp As FileInfo = dp.TempFile
-      fiNewTmp.MoveTo(fiTmp.FullName)
-      If execute Then
-        Dim proc As Process = ExecuteURI(fiTmp.FullName, fiTmp.Directory.FullName, params, style)
-        proc.WaitForExit()
+    Using dp As New DownloadProgress(title, uri, fiTmp.FullName, proxySettings.ProxyObject)
+      If dp.ShowDialog = DialogResult.OK Then
+        Dim fiNewTmp As FileInfo = dp.TempFile
+        fiNewTmp.MoveTo(fiTmp.FullName)
+        If execute Then
+          Using proc As Process = ExecuteURI(fiTmp.FullName, fiTmp.Directory.FullName, params, style)
+            proc.WaitForExit()
+          End Using
+        End If
+        If delete AndAlso fiTmp.Exists Then
+          fiTmp.Delete()
+        End If
+        Return True
+      Else
+        Return False
       End If
-      If delete AndAlso fiTmp.Exists Then
-        fiTmp.Delete()
-      End If
-      Return True
-    Else
-      Return False
-    End If
+    End Using
   End Function
 
   Private Shared Sub DownloadAndExecuteThread(ByVal state As Object)
@@ -229,6 +233,7 @@ Public Class DownloadExecute
   Public Shared Sub EndDownloadAndExecuteItem(ByVal ar As IAsyncResult)
     Dim tmp As DownloadExecuteAsyncResult = CType(ar, DownloadExecuteAsyncResult)
     tmp.AsyncWaitHandle.WaitOne()
+    tmp.AsyncWaitHandle.Close()
     If tmp.ExceptionOccurred Then
       Throw tmp.AsyncException
     End If

@@ -260,11 +260,12 @@ Public Class frmInstaller
     End Sub
 
     Private Sub lnkProxySettings_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lnkProxySettings.LinkClicked
-        Dim p As New ProxySettingsForm(_proxySettings)
-        ' The settings are replaced only on OK, so Cancel keeps the previous proxy settings.
-        If p.ShowDialog(Me) = DialogResult.OK Then
-            _proxySettings = p.Settings
-        End If
+        Using p As New ProxySettingsForm(_proxySettings)
+            ' The settings are replaced only on OK, so Cancel keeps the previous proxy settings.
+            If p.ShowDialog(Me) = DialogResult.OK Then
+                _proxySettings = p.Settings
+            End If
+        End Using
     End Sub
 
 #End Region
