@@ -146,7 +146,8 @@ Public Class DrawingHelper
       gBrush.Dispose()
     End Try
 
-    gBrush = New LinearGradientBrush(r, innerColor, outerColor, 0F, True)
+    gBrush = New LinearGradientBrush( _
+      New Rectangle(ctrl.Width - borderWidth, 0, borderWidth, ctrl.Height), innerColor, outerColor, 0F, True)
     Try
       graphicsSurface.FillRectangle( _
         gBrush, _
@@ -166,7 +167,8 @@ Public Class DrawingHelper
       gBrush.Dispose()
     End Try
 
-    gBrush = New LinearGradientBrush(topRec, innerColor, outerColor, 90.0F, True)
+    gBrush = New LinearGradientBrush( _
+      New Rectangle(0, ctrl.Height - borderWidth, ctrl.Width, borderWidth), innerColor, outerColor, 90.0F, True)
     Try
       graphicsSurface.FillRectangle( _
         gBrush, _
