@@ -178,7 +178,7 @@ Partial Class frmInstaller
         Me.pnlLinks.Controls.Add(Me.lnk0)
         Me.pnlLinks.Location = New System.Drawing.Point(464, 16)
         Me.pnlLinks.Name = "pnlLinks"
-        Me.pnlLinks.Size = New System.Drawing.Size(224, 144)
+        Me.pnlLinks.Size = New System.Drawing.Size(224, 156)
         Me.pnlLinks.TabIndex = 23
         '
         'lblDocTitle
@@ -200,7 +200,7 @@ Partial Class frmInstaller
         Me.lnk5.FlatStyle = System.Windows.Forms.FlatStyle.System
         Me.lnk5.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lnk5.LinkBehavior = System.Windows.Forms.LinkBehavior.HoverUnderline
-        Me.lnk5.Location = New System.Drawing.Point(8, 144)
+        Me.lnk5.Location = New System.Drawing.Point(8, 140)
         Me.lnk5.Name = "lnk5"
         Me.lnk5.Size = New System.Drawing.Size(208, 24)
         Me.lnk5.TabIndex = 25
