@@ -15,7 +15,7 @@ Public Class frmInstaller
 
 #Region "Configuration Variables"
 
-    Private Const PACKAGE_proxySettings As String = "packages.xml"
+    Private Const PACKAGE_FILE As String = "packages.xml"
     Private _errorLoading As Boolean = False
     Private _config As XmlDocument
     Private _proxySettings As New DrareTro.WebDownload.ProxySettings
@@ -34,7 +34,7 @@ Public Class frmInstaller
             _config.XmlResolver = Nothing
             ' A relative path is resolved against the current working directory, which may differ
             ' from the installer's own folder.
-            _config.Load(PACKAGE_proxySettings)
+            _config.Load(PACKAGE_FILE)
 
             'set the title on the page and the form
             Dim title As String = _config.DocumentElement.GetAttribute("title")
