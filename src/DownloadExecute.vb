@@ -157,7 +157,6 @@ Public Class DownloadExecute
       ByVal fileIndex As Integer, _
       ByVal fileCount As Integer, _
       ByVal proxySettings As ProxySettings) As Boolean
-    Dim ret As Boolean = False
     Dim title As String = String.Format("Downloading File ({0} of {1})", fileIndex, fileCount)
     Dim fi As FileInfo
     Dim fiTmp As FileInfo
@@ -171,8 +170,7 @@ Public Class DownloadExecute
         CType([Enum].Parse(GetType(ProcessWindowStyle), downloadItem.GetAttribute("windowstyle")), ProcessWindowStyle)
     Using dp As New DownloadProgress(title, uri, fiTmp.FullName, proxySettings.ProxyObject)
       If dp.ShowDialog = DialogResult.OK Then
-        Dim fiNewTmp As FileInfo = dp.TempFile
-        fiNewTmp.MoveTo(fiTmp.FullName)
+        dp.TempFile.MoveTo(fiTmp.FullName)
         If execute Then
           Using proc As Process = ExecuteURI(fiTmp.FullName, fiTmp.Directory.FullName, params, style)
             proc.WaitForExit()
