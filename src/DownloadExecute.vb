@@ -221,19 +221,19 @@ Public Class DownloadExecute
       ByVal proxySettings As ProxySettings, _
       ByVal state As Object, _
       ByVal callback As WaitCallback) As IAsyncResult
-    Dim state2 As New DownloadExecuteAsyncResult(state, callback)
-    If Not ThreadPool.QueueUserWorkItem(AddressOf DownloadAndExecuteThread, New Object() {config, index, proxySettings, state2}) Then
+    Dim asyncResult As New DownloadExecuteAsyncResult(state, callback)
+    If Not ThreadPool.QueueUserWorkItem(AddressOf DownloadAndExecuteThread, New Object() {config, index, proxySettings, asyncResult}) Then
       Throw New ApplicationException("Unable to process request at this time.")
     End If
-    Return state2
+    Return asyncResult
   End Function
 
   Public Shared Sub EndDownloadAndExecuteItem(ByVal ar As IAsyncResult)
-    Dim tmp As DownloadExecuteAsyncResult = CType(ar, DownloadExecuteAsyncResult)
-    tmp.AsyncWaitHandle.WaitOne()
-    tmp.AsyncWaitHandle.Close()
-    If tmp.ExceptionOccurred Then
-      Throw tmp.AsyncException
+    Dim asyncResult As DownloadExecuteAsyncResult = CType(ar, DownloadExecuteAsyncResult)
+    asyncResult.AsyncWaitHandle.WaitOne()
+    asyncResult.AsyncWaitHandle.Close()
+    If asyncResult.ExceptionOccurred Then
+      Throw asyncResult.AsyncException
     End If
   End Sub
 #End Region
