@@ -87,7 +87,7 @@ Public Class DrawingHelper
     ByVal innerColor As Color, _
     ByVal outerColor As Color)
 
-    Dim keySlice As Integer = borderWidth * 2
+    Dim doubleBorderWidth As Integer = borderWidth * 2
     Dim outerBrush As SolidBrush = New SolidBrush(outerColor)
     Dim innerBrush As SolidBrush = New SolidBrush(innerColor)
     Try
@@ -118,13 +118,13 @@ Public Class DrawingHelper
         innerColor}
         .Positions = New Single() {0.0F, 1.0F}
       End With
-      FillEllipse(keySlice, 0, 0, graphicsSurface, gradientShape)
-      FillEllipse(keySlice, 0, ctrl.Height - keySlice, graphicsSurface, gradientShape)
-      FillEllipse(keySlice, ctrl.Width - keySlice, 0, graphicsSurface, gradientShape)
+      FillEllipse(doubleBorderWidth, 0, 0, graphicsSurface, gradientShape)
+      FillEllipse(doubleBorderWidth, 0, ctrl.Height - doubleBorderWidth, graphicsSurface, gradientShape)
+      FillEllipse(doubleBorderWidth, ctrl.Width - doubleBorderWidth, 0, graphicsSurface, gradientShape)
       FillEllipse( _
-        keySlice, _
-        ctrl.Width - keySlice, _
-        ctrl.Height - keySlice, _
+        doubleBorderWidth, _
+        ctrl.Width - doubleBorderWidth, _
+        ctrl.Height - doubleBorderWidth, _
         graphicsSurface, _
         gradientShape)
 
@@ -132,8 +132,8 @@ Public Class DrawingHelper
         innerBrush, _
         borderWidth, _
         borderWidth, _
-        ctrl.Width - keySlice, _
-        ctrl.Height - keySlice)
+        ctrl.Width - doubleBorderWidth, _
+        ctrl.Height - doubleBorderWidth)
     Finally
       outerBrush.Dispose()
       innerBrush.Dispose()
@@ -141,7 +141,7 @@ Public Class DrawingHelper
     Dim r As Rectangle = New Rectangle(0, 0, borderWidth, ctrl.Height)
     Dim gBrush As LinearGradientBrush = New LinearGradientBrush(r, outerColor, innerColor, 0F, True)
     Try
-      graphicsSurface.FillRectangle(gBrush, 0, borderWidth, borderWidth, ctrl.Height - keySlice)
+      graphicsSurface.FillRectangle(gBrush, 0, borderWidth, borderWidth, ctrl.Height - doubleBorderWidth)
     Finally
       gBrush.Dispose()
     End Try
@@ -154,7 +154,7 @@ Public Class DrawingHelper
         ctrl.Width - borderWidth, _
         borderWidth, _
         borderWidth, _
-        ctrl.Height - keySlice)
+        ctrl.Height - doubleBorderWidth)
     Finally
       gBrush.Dispose()
     End Try
@@ -162,7 +162,7 @@ Public Class DrawingHelper
     Dim topRec As Rectangle = New Rectangle(0, 0, ctrl.Width, borderWidth)
     gBrush = New LinearGradientBrush(topRec, outerColor, innerColor, 90.0F, True)
     Try
-      graphicsSurface.FillRectangle(gBrush, borderWidth, 0, ctrl.Width - keySlice, borderWidth)
+      graphicsSurface.FillRectangle(gBrush, borderWidth, 0, ctrl.Width - doubleBorderWidth, borderWidth)
     Finally
       gBrush.Dispose()
     End Try
@@ -174,7 +174,7 @@ Public Class DrawingHelper
         gBrush, _
         borderWidth, _
         ctrl.Height - borderWidth, _
-        ctrl.Width - keySlice, _
+        ctrl.Width - doubleBorderWidth, _
         borderWidth)
     Finally
       gBrush.Dispose()
