@@ -243,15 +243,12 @@ Public Class frmInstaller
         ' On any failure, such as an item with no description element, the label keeps its current
         ' text.
         Try
-            Dim desc As String
-
             'get a reference to the items in the config file
             Dim items As XmlNodeList = _config.DocumentElement.SelectNodes("item")
 
             'get the item info
             Dim item As XmlElement = items(index)
-            desc = item("description").InnerText
-            lblDescription.Text = desc
+            lblDescription.Text = item("description").InnerText
         Catch ex As Exception
 
         End Try
